@@ -1,0 +1,105 @@
+Module Posodobi
+    Public Sub d(Silent As Boolean)
+        Dim f As New Form
+        Dim l2 As New Label
+        Dim i As Integer
+        Dim newUpdateVersion As String
+        Dim l3 As New Label
+        Dim pic1 As New PictureBox
+
+        With f
+            .StartPosition = FormStartPosition.CenterScreen
+            .FormBorderStyle = Windows.Forms.FormBorderStyle.FixedToolWindow
+            .Text = "Update"
+            .Width = 250
+            .Height = 100
+
+            l3.Text = ""
+            l3.AutoSize = True
+
+            l2.Text = "Connecting..."
+            l2.AutoSize = True
+
+            pic1.Image = My.Resources.kiwi_random_wallpaper_ura
+            pic1.SizeMode = PictureBoxSizeMode.AutoSize
+
+            .Controls.Add(l2)
+            .Controls.Add(l3)
+            .Controls.Add(pic1)
+
+            l3.Top = (.Height / 2) - (l3.Height) - 2
+            l3.Left = 70
+
+            l2.Top = l3.Top - l2.Height - 3
+            l2.Left = l3.Left
+
+            pic1.Top = 24
+            pic1.Left = 30
+
+            If Not Silent Then
+                .Show()
+                My.Application.DoEvents()
+            End If
+        End With
+
+        Try
+            MkDir(My.Application.Info.DirectoryPath & "\temp")
+        Catch ex As Exception
+
+        End Try
+
+        Dim tempUpdatePath As String = My.Application.Info.DirectoryPath & "\temp\"
+        Dim tempUpdateFullPath As String = System.IO.Path.GetFullPath(tempUpdatePath)
+
+        l2.Text = "Downloading..."
+        My.Application.DoEvents()
+
+        Try
+            My.Computer.Network.DownloadFile(MAIN.KRW_Update_URL & "update.txt",
+                                     tempUpdatePath & "update.txt",
+                                     "", "",
+                                     False, 4000, True)
+
+            Using sr As New System.IO.StreamReader(tempUpdatePath & "update.txt")
+                Do
+                    newUpdateVersion = sr.ReadLine()
+
+                    l3.Text = newUpdateVersion
+                    My.Application.DoEvents()
+
+                    Dim targetPath As String = System.IO.Path.GetFullPath(tempUpdatePath & newUpdateVersion)
+                    If Not targetPath.StartsWith(tempUpdateFullPath, StringComparison.OrdinalIgnoreCase) Then
+                        Continue Do
+                    End If
+
+                    My.Computer.Network.DownloadFile(MAIN.KRW_Update_URL & "update/" & newUpdateVersion,
+                                                 targetPath,
+                                                 "", "",
+                                                 False, 4000, True)
+
+                Loop Until newUpdateVersion Is Nothing
+                sr.Close()
+            End Using
+
+        Catch ex As Exception
+
+        Finally
+            f.Dispose()
+        End Try
+
+        Try
+            If Silent Then
+                i = Shell(My.Application.Info.DirectoryPath & "\Update.exe /silent", AppWinStyle.NormalFocus)
+            Else
+                i = Shell(My.Application.Info.DirectoryPath & "\Update.exe", AppWinStyle.NormalFocus)
+            End If
+
+        Catch ex As Exception
+            If Not Silent Then
+                MsgBox("Update.exe is missing. Please reinstall the application!", MsgBoxStyle.Critical)
+            End If
+        End Try
+
+        End
+    End Sub
+End Module
