@@ -1,0 +1,3 @@
+Public Class Aktivnosti
+
+End Class
