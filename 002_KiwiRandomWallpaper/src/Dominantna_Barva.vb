@@ -1,25 +1,11 @@
-Imports System.Drawing.Imaging
-Imports System.Runtime.InteropServices
-
 Public Class Dominantna_Barva
 
     'Najpogostejša barva slike: vsak kanal na 32 nivojev (vrednost \ 8), vrne povprečje pravih pikslov v tem predalu
     Shared Function GetDominantColor(ByVal img As Image) As Color
         Dim w As Integer = img.Width
         Dim h As Integer = img.Height
-
-        'kopija v 32bppArgb, da so piksli vedno B, G, R, A
-        Dim bmp As New Bitmap(w, h, PixelFormat.Format32bppArgb)
-        Using g As Graphics = Graphics.FromImage(bmp)
-            g.DrawImage(img, 0, 0, w, h)
-        End Using
-
-        Dim podatki As BitmapData = bmp.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb)
-        Dim stride As Integer = podatki.Stride
-        Dim piksli(stride * h - 1) As Byte
-        Marshal.Copy(podatki.Scan0, piksli, 0, piksli.Length)
-        bmp.UnlockBits(podatki)
-        bmp.Dispose()
+        Dim stride As Integer
+        Dim piksli As Byte() = Preberi_Piksle(img, stride)
 
         Dim Stevilo(32767) As Integer
         Dim VsotaR(32767) As Long
@@ -47,6 +33,22 @@ Public Class Dominantna_Barva
         Next
 
         Return Color.FromArgb(CInt(VsotaR(Naj) \ Stevilo(Naj)), CInt(VsotaG(Naj) \ Stevilo(Naj)), CInt(VsotaB(Naj) \ Stevilo(Naj)))
+    End Function
+
+    'Piksli slike kot B, G, R, A (kopija v 32bppArgb), vrstica za vrstico po stride bajtov
+    Shared Function Preberi_Piksle(ByVal img As Image, ByRef stride As Integer) As Byte()
+        Dim bmp As New Bitmap(img.Width, img.Height, PixelFormat.Format32bppArgb)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            g.DrawImage(img, 0, 0, img.Width, img.Height)
+        End Using
+
+        Dim podatki As BitmapData = bmp.LockBits(New Rectangle(0, 0, img.Width, img.Height), ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb)
+        stride = podatki.Stride
+        Dim piksli(stride * img.Height - 1) As Byte
+        Marshal.Copy(podatki.Scan0, piksli, 0, piksli.Length)
+        bmp.UnlockBits(podatki)
+        bmp.Dispose()
+        Return piksli
     End Function
 
 End Class

@@ -16,7 +16,7 @@ Public Class MAIN
 
 
     Public Slike_na_Strezniku As String = "http://www.imgbase.info/images/safe-wallpapers/"
-    Public Mapa_za_Shranjevanje_Slik As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyPictures) & "\Kiwi Random Wallpaper\"
+    Public Mapa_za_Shranjevanje_Slik As String = IO.Path.Combine(System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyPictures), "Kiwi Random Wallpaper") & IO.Path.DirectorySeparatorChar
     Public Verzija_na_Voljo As String = ""
     Public Trenutna_Verzija = My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Build
     Public Standardni_Naslov As String = "Kiwi Random Wallpaper " & Trenutna_Verzija
@@ -56,6 +56,8 @@ Public Class MAIN
         Prog.Posodobi_Ikono_Wallpaperja(False)
         'pogleda kakšna je trenutna barva ozadja
         Prog.Dobi_Izbrano_Desktop_Barvo()
+        'samodejna menjava po nastavitvah
+        Prog.Nastavi_Avtomatiko()
 
 
         'Če je krw zagnan v background načinu-------------------------------------------------
@@ -352,7 +354,7 @@ Public Class MAIN
 
     Private Sub BackgroundWorker_Verzija_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker_Verzija.RunWorkerCompleted
         Try
-            If CDec(Verzija_na_Voljo) > CDec(Trenutna_Verzija) Then
+            If New Version(Verzija_na_Voljo) > New Version(Trenutna_Verzija) Then
                 Me.Text = Standardni_Naslov & " [NEW version available: " & Verzija_na_Voljo & "]"
                 Nastavitve.Button11.Visible = True
                 If Me.Visible = True Then

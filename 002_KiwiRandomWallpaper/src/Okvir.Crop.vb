@@ -81,6 +81,19 @@ Partial Module Okvir_Crop
             .PictureBox1.Invalidate()
         End With
     End Sub
+    Public Sub Naredi_Crop_Okvir()
+        CropWidth = nWd
+        nSize = 10
+        rcLT = New Rectangle(0, 0, nSize, nSize)
+        rcRT = rcLT
+        rcLB = rcLT
+        rcRB = rcLT
+        BrushColor = Color.White
+        AlphaBlend = 80
+        BrushRect = New SolidBrush(Color.FromArgb(AlphaBlend, BrushColor))
+        BrushRectSmall = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.Percent50, Color.Black, BrushColor)
+        rcOriginal = CropRect
+    End Sub
     Public Sub Posodobi_Crop()
         imageWidth = Slika_Pokazi.PictureBox1.Image.Width
         imageHeight = Slika_Pokazi.PictureBox1.Image.Height
@@ -153,6 +166,15 @@ Partial Module Okvir_Crop
                                         Slika_Pokazi.PictureBox1.Image.Height)
             iaPicture = New System.Drawing.Imaging.ImageAttributes()
         End If
+    End Sub
+    Public Sub FinalizePicture()
+        gfxPicture = Graphics.FromImage(bmpPicture)
+        iaPicture.SetColorMatrix(cmPicture)
+        rctPicture = New Rectangle(0, 0, bmpPicture.Width, bmpPicture.Height)
+        gfxPicture.DrawImage(Slika_Pokazi.PictureBox1.Image, rctPicture, 0, 0, bmpPicture.Width, bmpPicture.Height, GraphicsUnit.Pixel, iaPicture)
+        Slika_Pokazi.PictureBox1.Image = bmpPicture
+        gfxPicture.Dispose()
+        If Crop_v_Poteku = True Then Posodobi_Crop()
     End Sub
     Public Sub CropImage(Predogled As Boolean)
         Try

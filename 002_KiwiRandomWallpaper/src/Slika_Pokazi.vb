@@ -293,6 +293,27 @@ Public Class Slika_Pokazi
 
 #Region "CROP WALL PREVIEW"
 
+    Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        ' A drag starts only while cropping: on a corner handle it resizes the box, inside it moves it.
+        If Okvir_Crop.Crop_v_Poteku = False Or e.Button <> System.Windows.Forms.MouseButtons.Left Then Exit Sub
+        Dim MousePoint As New Point(e.X, e.Y)
+        If Okvir_Crop.rcLT.Contains(MousePoint) = True Then
+            Okvir_Crop.nResizeLT = 1
+        ElseIf Okvir_Crop.rcRT.Contains(MousePoint) = True Then
+            Okvir_Crop.nResizeRT = 1
+        ElseIf Okvir_Crop.rcLB.Contains(MousePoint) = True Then
+            Okvir_Crop.nResizeBL = 1
+        ElseIf Okvir_Crop.rcRB.Contains(MousePoint) = True Then
+            Okvir_Crop.nResizeRB = 1
+        ElseIf Okvir_Crop.CropRect.Contains(MousePoint) = True Then
+            Okvir_Crop.nCropRect = 1
+        End If
+        Okvir_Crop.ptOld = MousePoint
+        Okvir_Crop.rcOriginal = Okvir_Crop.CropRect
+        Okvir_Crop.rcNew = Okvir_Crop.CropRect
+        Okvir_Crop.nThatsIt = 1
+    End Sub
+
     Private Sub PictureBox1_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
         Dim MousePoint As New Point(e.X, e.Y)
         Dim nNewX As Integer

@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 Public Class rtaGlassEffect
 
     <StructLayout(LayoutKind.Sequential)> _
