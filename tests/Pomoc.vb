@@ -32,13 +32,19 @@ Module Pomoc
         Dim sporocila As Integer = 0
         Dim konec As Date = Date.Now.AddSeconds(60)
         Do Until p.WaitForExit(500) OrElse Date.Now > konec
-            For Each okno As String In Xdotool("search --name ^OK$").Split(New Char() {ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
-                Xdotool("mousemove --window " & okno & " 5 5 click 1")
-                sporocila += 1
-            Next
+            sporocila += Klikni("OK")
         Loop
         If Not p.HasExited Then p.Kill()
         Return sporocila
+    End Function
+
+    ' Clicks every button (window) of that text on the screen and returns how many there were.
+    Public Function Klikni(Besedilo As String) As Integer
+        Dim Okna As String() = Xdotool("search --name ^" & Besedilo & "$").Split(New Char() {ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+        For Each okno As String In Okna
+            Xdotool("mousemove --window " & okno & " 5 5 click 1")
+        Next
+        Return Okna.Length
     End Function
 
     Private Function Xdotool(args As String) As String

@@ -173,11 +173,16 @@ Module Prog
         If Datoteka = "" OrElse Not IO.File.Exists(Datoteka) Then Exit Sub
         Dim Vir As String = Microsoft.Win32.Registry.GetValue(Namizje, Vir_Ozadja, "")
         If Vir = "" OrElse Not IO.File.Exists(Vir) Then Vir = Datoteka
-        MAIN.PictureBox1.Image = Nalozi_Kopijo(Datoteka)
-        Using Slika As Image = Nalozi_Kopijo(Vir)
-            MAIN.Button12.BackColor = Dobi_Povprecno_Barvo_Slike(Slika)
-            MAIN.Button13.BackColor = Dominantna_Barva.GetDominantColor(Slika)
-        End Using
+        Try
+            MAIN.PictureBox1.Image = Nalozi_Kopijo(Datoteka)
+            Using Slika As Image = Nalozi_Kopijo(Vir)
+                MAIN.Button12.BackColor = Dobi_Povprecno_Barvo_Slike(Slika)
+                MAIN.Button13.BackColor = Dominantna_Barva.GetDominantColor(Slika)
+            End Using
+        Catch ex As Exception
+            'Datoteka ni slika
+            Exit Sub
+        End Try
         If Obvesti Then MAIN.NotifyIcon1.ShowBalloonTip(3000, MAIN.Standardni_Naslov, "Wallpaper changed", ToolTipIcon.Info)
     End Sub
 
