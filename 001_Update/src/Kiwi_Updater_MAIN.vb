@@ -6,7 +6,7 @@ Public Class Kiwi_Updater_MAIN
     Private Sub Kiwi_Updater_MAIN_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim silent As Boolean = False
 
-        Dim dir As String = My.Application.Info.DirectoryPath & "\"
+        Dim dir As String = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar
         Dim tempdir As String = dir & "temp" & "\"
         Dim JOBS As String = tempdir & "update.txt"
 
