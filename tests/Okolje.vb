@@ -4,7 +4,8 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Module Okolje
-    Public Const Vrata As Integer = 8091
+    ' A free port: test runs at the same time don't meet.
+    Public ReadOnly Vrata As Integer = Prosta_Vrata()
     Public Streznik As Process
     Private Nadzor As Form
     ' An exception that the program's UI code let through.
@@ -34,19 +35,38 @@ Module Okolje
         Return Nothing
     End Function
 
+    Public Function Prosta_Vrata() As Integer
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Any, 0)
+        l.Start()
+        Prosta_Vrata = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+    End Function
+
     Public Sub Zazeni_Streznik()
-        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(Bin, "server", "StubServer.exe") & """ " & Vrata)
+        Streznik = Nov_Streznik(Vrata, "")
+    End Sub
+
+    ' A stand-in server on that port with its data in that folder ("": the one in stubs/). A shell runs
+    ' it and ends it when its input closes: in Ustavi, or when the test run ends in any way.
+    Public Function Nov_Streznik(Na_Vratih As Integer, Podatki As String) As Process
+        Dim psi As New ProcessStartInfo("sh", "-c ""mono '" & Path.Combine(Bin, "server", "StubServer.exe") & "' " & Na_Vratih & If(Podatki = "", "", " '" & Podatki & "'") & " & read x; kill $!; wait $!""")
         psi.UseShellExecute = False
+        psi.RedirectStandardInput = True
         psi.RedirectStandardOutput = True
-        Streznik = Process.Start(psi)
-        Streznik.StandardOutput.ReadLine()
+        Dim p As Process = Process.Start(psi)
+        p.StandardOutput.ReadLine()
+        ' The rest of its log, so that it never waits on a full pipe.
+        Threading.Tasks.Task.Run(Sub() p.StandardOutput.ReadToEnd())
+        Return p
+    End Function
+
+    Public Sub Ustavi(Streznik As Process)
+        If Not Streznik.HasExited Then Streznik.StandardInput.Close()
+        Streznik.WaitForExit()
     End Sub
 
     Public Sub Ustavi_Streznik()
-        If Streznik IsNot Nothing AndAlso Not Streznik.HasExited Then
-            Streznik.Kill()
-            Streznik.WaitForExit()
-        End If
+        If Streznik IsNot Nothing Then Ustavi(Streznik)
     End Sub
 
     ' Runs on the UI thread and waits for it.
@@ -84,6 +104,21 @@ Module Okolje
         Return n
     End Function
 
+    ' Clicks the button of that text on the message box or dialog that shows within 10 s.
+    Public Sub Odgovori(Gumb As String)
+        Pocakaj_Okno(Gumb)
+        Klikni(Gumb)
+    End Sub
+
+    ' Waits until a window (a control) of that text is on the screen.
+    Public Sub Pocakaj_Okno(Besedilo As String)
+        Dim Konec As Date = Date.Now.AddSeconds(10)
+        Do While Xdotool("search --name ^" & Besedilo & "$") = ""
+            If Date.Now > Konec Then Throw New TimeoutException("no window " & Besedilo)
+            Threading.Thread.Sleep(200)
+        Loop
+    End Sub
+
     ' The program's default instances and settings; use them on the UI thread only.
     Public ReadOnly Property Okno As Kiwi_Random_Wallpaper.MAIN
         Get
@@ -106,11 +141,60 @@ Module Okolje
     ' A fresh main window on a new wallpaper folder, loaded as at the program's start.
     Public Sub Odpri_Okno()
         Dim Mapa As String = Path.Combine(Path.GetTempPath(), "kiwi_slike_" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+        ' The folder is set before anything else: closing the preview cleans the folder of the
+        ' window that is there (the first one would use the user's own).
         Na_UI(Sub()
-                  If Kiwi_Random_Wallpaper.My.MyProject.Forms.Slika_Pokazi IsNot Nothing Then Predogled.Dispose()
+                  Okno.Mapa_za_Shranjevanje_Slik = Mapa
+                  Predogled.Dispose()
                   Okno.Dispose()
                   Okno.Mapa_za_Shranjevanje_Slik = Mapa
                   Okno.Show()
               End Sub)
     End Sub
+
+    ' A fresh main window whose random wallpaper (any category, any size) is shown in the preview.
+    Public Sub Odpri_Predogled()
+        Na_UI(Sub()
+                  Nastavitve.Nastavitve_Get_Images_from_Different_Res = True
+                  Nastavitve.Nastavitve_Get_Different_Res_Style = 0
+              End Sub)
+        Odpri_Okno()
+        Pocakaj(Function() Okno.Button1.Enabled)
+        Na_UI(Sub() Okno.Button1.PerformClick())
+        Pocakaj(Function() Kiwi_Random_Wallpaper.My.MyProject.Forms.Slika_Pokazi IsNot Nothing AndAlso Predogled.Visible AndAlso Predogled.PictureBox1.Image IsNot Nothing)
+    End Sub
 End Module
+
+' Test classes that change the program's settings or the desktop's registry values inherit this:
+' it puts them back as they were after each test.
+Public MustInherit Class Z_Obnovo
+    Implements IDisposable
+    Private Shared ReadOnly Vrednosti As String() = {"Control Panel\Desktop|Wallpaper", "Control Panel\Desktop|WallpaperStyle", "Control Panel\Desktop|TileWallpaper", "Control Panel\Desktop|Kiwi_Wallpaper_Source", "Control Panel\Colors|Background"}
+    Private ReadOnly Register As New Dictionary(Of String, Object)
+    Private ReadOnly Shranjeno As New Dictionary(Of String, Object)
+
+    Public Sub New()
+        For Each v As String In Vrednosti
+            Register(v) = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\" & v.Split("|"c)(0), v.Split("|"c)(1), Nothing)
+        Next
+        Na_UI(Sub()
+                  For Each p As Configuration.SettingsProperty In Nastavitve.Properties
+                      Shranjeno(p.Name) = Nastavitve(p.Name)
+                  Next
+              End Sub)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each v As String In Vrednosti
+            Using k As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(v.Split("|"c)(0))
+                If Register(v) Is Nothing Then k.DeleteValue(v.Split("|"c)(1), False) Else k.SetValue(v.Split("|"c)(1), Register(v))
+            End Using
+        Next
+        Na_UI(Sub()
+                  For Each Ime As String In Shranjeno.Keys
+                      Nastavitve(Ime) = Shranjeno(Ime)
+                  Next
+                  Nastavitve.Save()
+              End Sub)
+    End Sub
+End Class

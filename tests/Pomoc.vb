@@ -38,6 +38,24 @@ Module Pomoc
         Return sporocila
     End Function
 
+    ' Ends every process started from that folder, and those they start meanwhile (3 s without one).
+    Public Sub Koncaj_Procese(mapa As String)
+        Dim mirno As Integer = 0
+        Do While mirno < 15
+            mirno += 1
+            For Each d As String In Directory.GetDirectories("/proc")
+                Try
+                    If File.ReadAllText(Path.Combine(d, "cmdline")).Contains(mapa) Then
+                        Process.GetProcessById(CInt(Path.GetFileName(d))).Kill()
+                        mirno = 0
+                    End If
+                Catch
+                End Try
+            Next
+            Threading.Thread.Sleep(200)
+        Loop
+    End Sub
+
     ' Clicks every button (window) of that text on the screen and returns how many there were.
     Public Function Klikni(Besedilo As String) As Integer
         Dim Okna As String() = Xdotool("search --name ^" & Besedilo & "$").Split(New Char() {ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
@@ -47,7 +65,7 @@ Module Pomoc
         Return Okna.Length
     End Function
 
-    Private Function Xdotool(args As String) As String
+    Public Function Xdotool(args As String) As String
         Dim psi As New ProcessStartInfo("xdotool", args)
         psi.UseShellExecute = False
         psi.RedirectStandardOutput = True

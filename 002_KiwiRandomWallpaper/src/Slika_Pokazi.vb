@@ -79,8 +79,9 @@ Public Class Slika_Pokazi
                 x = My.Settings.Shrani_Sliko_Pot
             End If
             SaveFileDialog1.InitialDirectory = x
-            Me.SaveFileDialog1.ShowDialog()
-            ' An empty file name ends the save without writing anything.
+            ' A cancelled dialog or an empty file name ends the save without writing anything (the
+            ' dialog keeps the last name after a cancel).
+            If Me.SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
             If SaveFileDialog1.FileName = "" Then Exit Sub
             Dim tmpImageFormat As Drawing.Imaging.ImageFormat
             ' FilterIndex is 1-based and follows the filter order Jpeg, Bitmap, Png. Any other
