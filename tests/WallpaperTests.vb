@@ -111,6 +111,19 @@ Public Class WallpaperTests
     End Sub
 
     <Fact>
+    Public Sub Closing_the_progress_window_cancels_the_download()
+        Odpri_Okno()
+        Pocakaj(Function() Okno.TreeView1.Nodes.Count = 2)
+        Na_UI(Sub()
+                  Okno.Button1.PerformClick()
+                  Assert.True(Kiwi_Random_Wallpaper.My.MyProject.Forms.Aktivnosti.Visible)
+                  Kiwi_Random_Wallpaper.My.MyProject.Forms.Aktivnosti.Close()
+              End Sub)
+        Threading.Thread.Sleep(3000)
+        Na_UI(Sub() Assert.False(Predogled.Visible))
+    End Sub
+
+    <Fact>
     Public Sub Unknown_category_reports_the_server_error()
         Odpri_Okno()
         Pocakaj(Function() Okno.TreeView1.Nodes.Count = 2)
