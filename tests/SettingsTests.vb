@@ -273,4 +273,25 @@ Public Class SettingsTests
                   Assert.Equal("0 0 255", Register(Barve, "Background"))
               End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Open_wallpaper_folder_hands_the_folder_to_the_desktop_opener()
+        ' explorer.exe is the stand-in in stubs/; the desktop's opener here is a script that notes what it gets.
+        Dim Mapa As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "kiwi_odpri_" & Guid.NewGuid().ToString("N"))).FullName
+        File.WriteAllText(Path.Combine(Mapa, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" > '" & Path.Combine(Mapa, "odprto.txt") & "'" & vbLf)
+        Process.Start("chmod", "+x '" & Path.Combine(Mapa, "xdg-open") & "'").WaitForExit()
+        Dim Pot As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", Path.Combine(Koren, "stubs") & ":" & Mapa & ":" & Pot)
+        Try
+            Odpri_Okno()
+            Na_UI(Sub() Predogled.ToolStripButton1.PerformClick())
+            Dim Konec As Date = Date.Now.AddSeconds(10)
+            Do Until File.Exists(Path.Combine(Mapa, "odprto.txt")) OrElse Date.Now > Konec
+                Threading.Thread.Sleep(200)
+            Loop
+            Assert.Equal(Na_UI(Function() Okno.Mapa_za_Shranjevanje_Slik), File.ReadAllText(Path.Combine(Mapa, "odprto.txt")).TrimEnd(ControlChars.Lf))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", Pot)
+        End Try
+    End Sub
 End Class
