@@ -1,6 +1,7 @@
 ' The wallpaper program's start, categories and random wallpapers, through MAIN as the program
 ' joins it, with the stand-in server and browser engine.
 Public Class WallpaperTests
+    Inherits Z_Obnovo
     Const Namizje As String = "HKEY_CURRENT_USER\Control Panel\Desktop"
 
     Private Function Slika(Barve As Color(), Sirina As Integer) As Bitmap
@@ -168,9 +169,7 @@ Public Class WallpaperTests
                   Kiwi_Random_Wallpaper.Prog.Pocisti_Wallpaperje(False)
                   Assert.True(File.Exists(Mapa & "3.jpg"))
                   Kiwi_Random_Wallpaper.Prog.Pocisti_Wallpaperje(True)
-                  Nastavitve.Nastavitve_Save_Wallpapers = False
               End Sub)
         Assert.Equal({"1.jpg", "2.jpg", "Kiwi_Wallpaper.jpg"}, Directory.GetFiles(Mapa).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal))
-        Microsoft.Win32.Registry.SetValue(Namizje, "Kiwi_Wallpaper_Source", "")
     End Sub
 End Class
