@@ -178,6 +178,9 @@ Public MustInherit Class Z_Obnovo
             Register(v) = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\" & v.Split("|"c)(0), v.Split("|"c)(1), Nothing)
         Next
         Na_UI(Sub()
+                  ' The settings' one-time upgrade at the program's first start (MAIN load) would drop
+                  ' what a test sets before it opens the window: taken as done, as after that start.
+                  Nastavitve.Kiwi_Upgrade_Settings = False
                   For Each p As Configuration.SettingsProperty In Nastavitve.Properties
                       Shranjeno(p.Name) = Nastavitve(p.Name)
                   Next
