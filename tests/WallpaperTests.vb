@@ -138,6 +138,52 @@ Public Class WallpaperTests
     End Sub
 
     <Fact>
+    Public Sub Tray_minimising_hides_Open_shows_Exit_ends_and_background_starts_hidden()
+        ' A window manager and a tray panel (200x32, the screen's bottom right corner, the icon at its right
+        ' end) as on a desktop. The tray's menu opens up and left of the pointer: Open 72 pixels above it, Exit 14.
+        ' The tests' own main window, its title and its tray icon, goes first.
+        Na_UI(Sub() Okno.Dispose())
+        Dim Namizje_Procesi As Process() = {Process.Start("openbox"), Process.Start("trayer", "--edge bottom --align right --widthtype pixel --width 200 --heighttype pixel --height 32 --SetDockType true")}
+        Dim Mapa As String = Nova_Mapa()
+        Dim Vidno As String = "search --onlyvisible --name ""^Kiwi Random Wallpaper 1.0.0$"""
+        Dim Meni As Action(Of Integer) = Sub(Vrstica As Integer)
+                                             ' A window just shown takes the focus, which would close the menu.
+                                             Threading.Thread.Sleep(1500)
+                                             Xdotool("mousemove " & Screen.PrimaryScreen.Bounds.Width - 14 & " " & Screen.PrimaryScreen.Bounds.Height - 19 & " click 3")
+                                             Threading.Thread.Sleep(1500)
+                                             Xdotool("mousemove_relative -- -200 -" & Vrstica & " click 1")
+                                         End Sub
+        Dim Zazeni As Func(Of String, Process) = Function(Argumenti As String)
+                                                     Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(Mapa, "Kiwi Random Wallpaper.exe") & """ " & Argumenti)
+                                                     psi.UseShellExecute = False
+                                                     psi.EnvironmentVariables("MONO_IOMAP") = "all"
+                                                     Dim p As Process = Process.Start(psi)
+                                                     Pocakaj(Function() Xdotool(Vidno.Replace("--onlyvisible ", "")) <> "")
+                                                     ' The tray icon comes with the window.
+                                                     Threading.Thread.Sleep(3000)
+                                                     Return p
+                                                 End Function
+        Try
+            Dim Program As Process = Zazeni("")
+            Xdotool("windowminimize " & Xdotool(Vidno))
+            Pocakaj(Function() Xdotool(Vidno) = "")
+            Meni(72)
+            Pocakaj(Function() Xdotool(Vidno) <> "")
+            Meni(14)
+            Assert.True(Program.WaitForExit(15000))
+            Program = Zazeni("/background")
+            Assert.Equal("", Xdotool(Vidno))
+            Meni(14)
+            Assert.True(Program.WaitForExit(15000))
+        Finally
+            Koncaj_Procese(Mapa)
+            For Each p As Process In Namizje_Procesi
+                p.Kill()
+            Next
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Aspect_ratio_names_16_10_and_reduces_others()
         Assert.Equal("16:10", Kiwi_Random_Wallpaper.Prog.Dobi_Razmerje_iz_Resolucije(1280, 800))
         Assert.Equal("16:9", Kiwi_Random_Wallpaper.Prog.Dobi_Razmerje_iz_Resolucije(1920, 1080))

@@ -423,6 +423,8 @@ Public Class MAIN
 
     'System tray ko klineš meni Exit---------------------------------------------------------------
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+        'ikono umakne iz traya že tu: pod Mono se sicer konec programa ustavi
+        NotifyIcon1.Visible = False
         End
     End Sub
 
