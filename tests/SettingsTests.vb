@@ -186,6 +186,8 @@ Public Class SettingsTests
         Dim Port As Integer = Prosta_Vrata()
         Dim Drugi As Process = Nov_Streznik(Port, Podatki)
         Dim Mapa As String = Nova_Mapa()
+        ' A tray, as on a desktop: the program hands over with its tray icon shown.
+        Dim Pladenj As Process = Process.Start("trayer", "--edge bottom --align right --SetDockType true")
         Try
             Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(Mapa, "Kiwi Random Wallpaper.exe") & """ /background")
             psi.UseShellExecute = False
@@ -193,15 +195,19 @@ Public Class SettingsTests
             psi.EnvironmentVariables("MONO_IOMAP") = "all"
             psi.EnvironmentVariables("MONO_BROWSER_ENGINE") = "webkit"
             psi.EnvironmentVariables("http_proxy") = "http://127.0.0.1:" & Port
-            Process.Start(psi).Dispose()
-            Dim Konec As Date = Date.Now.AddSeconds(60)
-            Do Until File.Exists(Path.Combine(Mapa, "update_notes.txt")) OrElse Date.Now > Konec
-                Threading.Thread.Sleep(200)
-            Loop
-            Assert.Equal(File.ReadAllText(Path.Combine(Podatki, "krw", "update", "update_notes.txt")), File.ReadAllText(Path.Combine(Mapa, "update_notes.txt")))
+            Using Prvi As Process = Process.Start(psi)
+                Dim Konec As Date = Date.Now.AddSeconds(60)
+                Do Until File.Exists(Path.Combine(Mapa, "update_notes.txt")) OrElse Date.Now > Konec
+                    Threading.Thread.Sleep(200)
+                Loop
+                Assert.Equal(File.ReadAllText(Path.Combine(Podatki, "krw", "update", "update_notes.txt")), File.ReadAllText(Path.Combine(Mapa, "update_notes.txt")))
+                ' The program that handed over has ended; only the relaunched one runs.
+                Assert.True(Prvi.WaitForExit(15000))
+            End Using
         Finally
             Koncaj_Procese(Mapa)
             Ustavi(Drugi)
+            Pladenj.Kill()
         End Try
     End Sub
 

@@ -100,6 +100,8 @@ Module Posodobi
             End If
         End Try
 
+        'ikono umakne iz traya že tu: pod Mono se sicer konec programa ustavi
+        MAIN.NotifyIcon1.Visible = False
         End
     End Sub
 End Module
