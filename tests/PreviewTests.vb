@@ -185,6 +185,14 @@ Public Class PreviewTests
                   Assert.InRange(Po(Predogled.BrightnessToolStripMenuItem1, Siva).R, 186, 190)
                   Assert.InRange(Po(Predogled.ContrastToolStripMenuItem, Siva).R, 220, 221)
                   Assert.InRange(Po(Predogled.ContrastToolStripMenuItem1, Siva).R, 180, 181)
+                  ' The flips move a known pixel in the corner to the mirrored place.
+                  For Each Primer As Object() In {New Object() {Predogled.FlipHorizontallyToolStripMenuItem, New Point(3, 0)}, New Object() {Predogled.FlipVerticallyToolStripMenuItem, New Point(0, 1)}}
+                      Dim b As Bitmap = Slika(4, 2, Color.Blue)
+                      b.SetPixel(0, 0, Color.Red)
+                      Predogled.PictureBox1.Image = b
+                      Primer(0).PerformClick()
+                      Assert.Equal(Color.Red.ToArgb(), CType(Predogled.PictureBox1.Image, Bitmap).GetPixel(Primer(1).X, Primer(1).Y).ToArgb())
+                  Next
               End Sub)
     End Sub
 End Class

@@ -153,7 +153,7 @@ Public Class Slika_Pokazi
     Private Sub FlipHorizontallyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FlipHorizontallyToolStripMenuItem.Click
         ' Flipping works on a new Bitmap copy, so the image held in Slika_Undo_Manipulacije is not
         ' changed in place and Undo can still return to it.
-        Dim pic As New Bitmap(PictureBox1.Image)
+        Dim pic As Bitmap = PictureBox1.Image.Clone()
         pic.RotateFlip(RotateFlipType.RotateNoneFlipX)
         PictureBox1.Image = pic
         ToolStripButton3.Enabled = True
@@ -162,7 +162,7 @@ Public Class Slika_Pokazi
         If Okvir_Crop.Crop_v_Poteku = True Then Okvir_Crop.Posodobi_Crop()
     End Sub
     Private Sub FlipVerticallyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FlipVerticallyToolStripMenuItem.Click
-        Dim pic As New Bitmap(PictureBox1.Image)
+        Dim pic As Bitmap = PictureBox1.Image.Clone()
         ' Rotate180FlipX gives the same result as a vertical flip (RotateNoneFlipY).
         pic.RotateFlip(RotateFlipType.Rotate180FlipX)
         PictureBox1.Image = pic
