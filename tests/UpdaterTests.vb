@@ -30,12 +30,19 @@ Public Class UpdaterTests
     End Sub
 
     <Fact>
-    Public Sub Entry_outside_the_folders_or_missing_is_reported_and_keeps_temp()
+    Public Sub Entry_outside_the_folders_missing_or_failing_to_copy_is_reported_and_keeps_temp()
         File.WriteAllText(Path.Combine(mapa, "x"), "outside")
         File.WriteAllText(Path.Combine(temp, "update.txt"), "..\x" & vbLf & "missing.txt" & vbLf & "a.txt" & vbLf)
         Assert.Equal(2, Pozeni(mapa, "Update.exe", ""))
         Assert.Equal("new", File.ReadAllText(Path.Combine(mapa, "a.txt")))
         Assert.Equal("outside", File.ReadAllText(Path.Combine(mapa, "x")))
+        Assert.Null(Zagnan())
+        Assert.True(File.Exists(Path.Combine(temp, "update.txt")))
+        ' A copy that fails, here into a folder the program does not have yet, is reported the same way.
+        Directory.CreateDirectory(Path.Combine(temp, "lang"))
+        File.WriteAllText(Path.Combine(temp, "lang", "sl.txt"), "new")
+        File.WriteAllText(Path.Combine(temp, "update.txt"), "lang\sl.txt" & vbLf)
+        Assert.Equal(1, Pozeni(mapa, "Update.exe", ""))
         Assert.Null(Zagnan())
         Assert.True(File.Exists(Path.Combine(temp, "update.txt")))
     End Sub

@@ -75,21 +75,22 @@ Public Class Kiwi_Updater_MAIN
             If silent = False Then
                 MsgBox("Error updating files. Check if Kiwi Random Wallpaper is closed and run the updater again." & vbNewLine & vbNewLine & "Error:" & vbNewLine & ex.ToString, MsgBoxStyle.Critical)
             End If
+            ErrorOccured = True
         End Try
 
         Label1.Text = "Launching..."
         Label2.Text = ""
         My.Application.DoEvents()
 
-        ' Only per-file failures block relaunch and cleanup, which keeps temp for a rerun. An
-        ' exception caught above does not set ErrorOccured.
+        ' A failed entry or an exception while copying blocks relaunch and cleanup, which keeps
+        ' temp for a rerun.
         If Not ErrorOccured Then
             Try
                 Dim pid As Integer
                 If silent = True Then
-                    pid = Shell(dir & "Kiwi Random Wallpaper.exe /background", AppWinStyle.NormalFocus)
+                    pid = Shell("""" & dir & "Kiwi Random Wallpaper.exe"" /background", AppWinStyle.NormalFocus)
                 Else
-                    pid = Shell(dir & "Kiwi Random Wallpaper.exe", AppWinStyle.NormalFocus)
+                    pid = Shell("""" & dir & "Kiwi Random Wallpaper.exe""", AppWinStyle.NormalFocus)
                 End If
             Catch ex As Exception
 

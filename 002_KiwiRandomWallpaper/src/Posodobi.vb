@@ -89,9 +89,9 @@ Module Posodobi
 
         Try
             If Silent Then
-                i = Shell(IO.Path.Combine(My.Application.Info.DirectoryPath, "Update.exe") & " /silent", AppWinStyle.NormalFocus)
+                i = Shell("""" & IO.Path.Combine(My.Application.Info.DirectoryPath, "Update.exe") & """ /silent", AppWinStyle.NormalFocus)
             Else
-                i = Shell(IO.Path.Combine(My.Application.Info.DirectoryPath, "Update.exe"), AppWinStyle.NormalFocus)
+                i = Shell("""" & IO.Path.Combine(My.Application.Info.DirectoryPath, "Update.exe") & """", AppWinStyle.NormalFocus)
             End If
 
         Catch ex As Exception
