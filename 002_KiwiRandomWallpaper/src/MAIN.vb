@@ -161,7 +161,11 @@ Public Class MAIN
                         End If
 
                         If Not Avtomatika_Zdaj_Spreminja_Ozadnje Then
+                            Dim Prejsnja As Image = .PictureBox1.Image
                             .PictureBox1.Image = Image.FromFile(Slika_Zacasna_Datoteka)
+                            'prejšnja slika in njen undo se sprostita, da ne držita datotek
+                            If Prejsnja IsNot Nothing Then Prejsnja.Dispose()
+                            If Slika_Undo_Manipulacije IsNot Nothing Then Slika_Undo_Manipulacije.Dispose()
                             Slika_Undo_Manipulacije = .PictureBox1.Image
                             .ToolStripStatusLabel2.Text = .PictureBox1.Image.Width & "x" & .PictureBox1.Image.Height
                             .ToolStripStatusLabel4.Text = Prog.Dobi_Razmerje_iz_Resolucije(.PictureBox1.Image.Width, .PictureBox1.Image.Height)

@@ -199,9 +199,12 @@ Partial Module Okvir_Crop
 
             b = New Bitmap(Slika_Pokazi.PictureBox1.Image)
             CroppedRemake = b.Clone(tempRect, b.PixelFormat)
+            b.Dispose()
 
             If Predogled = True Then
+                Dim Prejsnji As Image = Slika_Pokazi.PictureBox2.Image
                 Slika_Pokazi.PictureBox2.Image = CType(CroppedRemake, Image)
+                If Prejsnji IsNot Nothing Then Prejsnji.Dispose()
             Else
                 Slika_Pokazi.PictureBox1.Image = CType(CroppedRemake, Image)
             End If

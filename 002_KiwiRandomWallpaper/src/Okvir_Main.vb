@@ -37,7 +37,6 @@ Public Class Okvir_Main
 
         gradientBrush.Dispose()
         r.Dispose()
-        g.Dispose()
     End Sub
 
 End Class

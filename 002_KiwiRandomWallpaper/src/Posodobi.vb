@@ -63,6 +63,8 @@ Module Posodobi
             Using sr As New System.IO.StreamReader(tempUpdatePath & "update.txt")
                 Do
                     newUpdateVersion = sr.ReadLine()
+                    'prazna vrstica ali konec seznama ga konča, kot v Update.exe
+                    If newUpdateVersion = "" Then Exit Do
 
                     l3.Text = newUpdateVersion
                     My.Application.DoEvents()
@@ -82,7 +84,11 @@ Module Posodobi
             End Using
 
         Catch ex As Exception
-
+            'brez vseh datotek se Update.exe ne zažene, program teče naprej
+            If Not Silent Then
+                MsgBox("Error downloading the update. Please try again later.", MsgBoxStyle.Critical)
+            End If
+            Exit Sub
         Finally
             f.Dispose()
         End Try

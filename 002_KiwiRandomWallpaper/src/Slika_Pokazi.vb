@@ -113,9 +113,15 @@ Public Class Slika_Pokazi
             ' Each item's Tag holds the wallpaper's file path. When the selection is cleared,
             ' FocusedItem can be Nothing, and the empty Catch then leaves the previous picture and
             ' labels in place.
-            MAIN.Slika_Zacasna_Datoteka = ListView1.FocusedItem.Tag
-            ' Image.FromFile keeps the file open for as long as the image is alive.
-            PictureBox1.Image = Drawing.Image.FromFile(MAIN.Slika_Zacasna_Datoteka)
+            Dim Izbrana As String = ListView1.FocusedItem.Tag
+            Dim Prejsnja As Image = PictureBox1.Image
+            ' Image.FromFile keeps the file open for as long as the image is alive, so the previous
+            ' picture and its undo snapshot are disposed once the new one has loaded. The path
+            ' follows only a picture that loaded.
+            PictureBox1.Image = Drawing.Image.FromFile(Izbrana)
+            MAIN.Slika_Zacasna_Datoteka = Izbrana
+            If Prejsnja IsNot Nothing Then Prejsnja.Dispose()
+            If MAIN.Slika_Undo_Manipulacije IsNot Nothing Then MAIN.Slika_Undo_Manipulacije.Dispose()
             ' The undo snapshot is the image exactly as loaded from the file.
             MAIN.Slika_Undo_Manipulacije = PictureBox1.Image
 
@@ -525,12 +531,12 @@ Public Class Slika_Pokazi
                 While y < PictureBox1.Height
                     Dim wd As Integer
                     Dim ht As Integer
-                    If wd = CInt(x + 50 > PictureBox1.Width) Then
+                    If x + 50 > PictureBox1.Width Then
                         wd = PictureBox1.Width - x
                     Else
                         wd = 50
                     End If
-                    If ht = CInt(y + 50 > PictureBox1.Height) Then
+                    If y + 50 > PictureBox1.Height Then
                         ht = PictureBox1.Height - y
                     Else
                         ht = 50
