@@ -86,11 +86,10 @@ Public Class Kiwi_Updater_MAIN
         ' temp for a rerun.
         If Not ErrorOccured Then
             Try
-                Dim pid As Integer
                 If silent = True Then
-                    pid = Shell("""" & dir & "Kiwi Random Wallpaper.exe"" /background", AppWinStyle.NormalFocus)
+                    Shell("""" & dir & "Kiwi Random Wallpaper.exe"" /background", AppWinStyle.NormalFocus)
                 Else
-                    pid = Shell("""" & dir & "Kiwi Random Wallpaper.exe""", AppWinStyle.NormalFocus)
+                    Shell("""" & dir & "Kiwi Random Wallpaper.exe""", AppWinStyle.NormalFocus)
                 End If
             Catch ex As Exception
 
@@ -102,7 +101,7 @@ Public Class Kiwi_Updater_MAIN
 
             End Try
         End If
-        System.Threading.Thread.Sleep(3000)
+        Thread.Sleep(3000)
         End
     End Sub
 

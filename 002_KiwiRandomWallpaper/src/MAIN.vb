@@ -364,10 +364,10 @@ Public Class MAIN
                 If Me.Visible = True Then
                     Dim Result As DialogResult = MessageBox.Show("New version is available: " & Verzija_na_Voljo & vbCrLf & "Do you wish to update for free?", "Update", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
                     If Result = DialogResult.Yes Then
-                        Posodobi.d(False)
+                        Posodobi.Prenesi_Posodobitev(False)
                     End If
                 Else
-                    Posodobi.d(True)
+                    Posodobi.Prenesi_Posodobitev(True)
                 End If
             End If
         Catch ex As Exception

@@ -82,7 +82,7 @@ Public Class Nastavitve
 
     'Posodobi program------------------------------------------------------------------------------
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
-        Posodobi.d(False)
+        Posodobi.Prenesi_Posodobitev(False)
     End Sub
 
 End Class

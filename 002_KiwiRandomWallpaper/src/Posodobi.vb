@@ -1,9 +1,8 @@
 Module Posodobi
-    Public Sub d(Silent As Boolean)
+    Public Sub Prenesi_Posodobitev(Silent As Boolean)
         Dim f As New Form
         Dim l2 As New Label
-        Dim i As Integer
-        Dim newUpdateVersion As String
+        Dim updateFileName As String
         Dim l3 As New Label
         Dim pic1 As New PictureBox
 
@@ -62,24 +61,24 @@ Module Posodobi
 
             Using sr As New System.IO.StreamReader(tempUpdatePath & "update.txt")
                 Do
-                    newUpdateVersion = sr.ReadLine()
+                    updateFileName = sr.ReadLine()
                     'prazna vrstica ali konec seznama ga konča, kot v Update.exe
-                    If newUpdateVersion = "" Then Exit Do
+                    If updateFileName = "" Then Exit Do
 
-                    l3.Text = newUpdateVersion
+                    l3.Text = updateFileName
                     My.Application.DoEvents()
 
-                    Dim targetPath As String = System.IO.Path.GetFullPath(tempUpdatePath & newUpdateVersion)
+                    Dim targetPath As String = System.IO.Path.GetFullPath(tempUpdatePath & updateFileName)
                     If Not targetPath.StartsWith(tempUpdateFullPath, StringComparison.OrdinalIgnoreCase) Then
                         Continue Do
                     End If
 
-                    My.Computer.Network.DownloadFile(MAIN.KRW_Update_URL & "update/" & newUpdateVersion,
+                    My.Computer.Network.DownloadFile(MAIN.KRW_Update_URL & "update/" & updateFileName,
                                                  targetPath,
                                                  "", "",
                                                  False, 4000, True)
 
-                Loop Until newUpdateVersion Is Nothing
+                Loop Until updateFileName Is Nothing
                 sr.Close()
             End Using
 
@@ -95,9 +94,9 @@ Module Posodobi
 
         Try
             If Silent Then
-                i = Shell("""" & IO.Path.Combine(My.Application.Info.DirectoryPath, "Update.exe") & """ /silent", AppWinStyle.NormalFocus)
+                Shell("""" & IO.Path.Combine(My.Application.Info.DirectoryPath, "Update.exe") & """ /silent", AppWinStyle.NormalFocus)
             Else
-                i = Shell("""" & IO.Path.Combine(My.Application.Info.DirectoryPath, "Update.exe") & """", AppWinStyle.NormalFocus)
+                Shell("""" & IO.Path.Combine(My.Application.Info.DirectoryPath, "Update.exe") & """", AppWinStyle.NormalFocus)
             End If
 
         Catch ex As Exception
