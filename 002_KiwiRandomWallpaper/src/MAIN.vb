@@ -39,7 +39,7 @@ Public Class MAIN
 
 
     'Starta glavna forma krw------------------------------------------------------------------
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MAIN_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Cursor = Cursors.WaitCursor
         Me.Text = Standardni_Naslov
 
@@ -119,18 +119,18 @@ Public Class MAIN
     'Slike posodablja posljivanje treeview-----------------------------------------------------
     Private Sub WebBrowser2_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser2.DocumentCompleted
         Me.Cursor = Cursors.WaitCursor
-        Dim OnlyInnerText As String = WebBrowser2.Document.Body.InnerHtml
+        Dim BodyHtml As String = WebBrowser2.Document.Body.InnerHtml
 
-        If OnlyInnerText = Nothing Then
+        If BodyHtml = Nothing Then
             If Avtomatika_Zdaj_Spreminja_Ozadnje = False Then
                 MsgBox("There was a Server script error. Please try again.", MsgBoxStyle.Critical)
             End If
         Else
-            If OnlyInnerText.Contains("<B>Warning</B>:") Then  'Če ne vrne rezultata napako 
+            If BodyHtml.Contains("<B>Warning</B>:") Then  'Če ne vrne rezultata napako 
                 If Avtomatika_Zdaj_Spreminja_Ozadnje = False Then
                     MsgBox("There was a Server script error. Please try again.", MsgBoxStyle.Critical)
                 End If
-            ElseIf OnlyInnerText.Contains("HTTP 404") Then 'Če ni povezave
+            ElseIf BodyHtml.Contains("HTTP 404") Then 'Če ni povezave
                 If Avtomatika_Zdaj_Spreminja_Ozadnje = False Then
                     If Prog.Povezava_z_Internetom() = True Then
                         MsgBox("Couldn't connect to the server. Please try again later.", MsgBoxStyle.Critical)
@@ -240,7 +240,7 @@ Public Class MAIN
             Potek_Trenutna_Vrednost = 0
 
             Do
-                BytesRead = ReadStream.Read(ReadBuffer, 0, 1000)                 'This will block until Data is available
+                BytesRead = ReadStream.Read(ReadBuffer, 0, ReadBuffer.Length)                 'This will block until Data is available
                 SaveStream.Write(ReadBuffer, 0, BytesRead)
                 If (Potek_Trenutna_Vrednost + BytesRead) <= Potek_Max Then
                     Potek_Trenutna_Vrednost += BytesRead
@@ -290,10 +290,10 @@ Public Class MAIN
     End Sub
 
     'To je nastavlja oziroma manipulira loading s timer---------------------------------------------------------
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_Kategorije.Tick
+    Private Sub Timer_Kategorije_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_Kategorije.Tick
         Odstevanje_Nalaganja += 1
 
-        Aktivnosti.ProgressBar1.Value = FormatNumber(3.3333333333333335 * Odstevanje_Nalaganja, 0)
+        Aktivnosti.ProgressBar1.Value = FormatNumber(100 / 30 * Odstevanje_Nalaganja, 0)
 
         If Odstevanje_Nalaganja = 30 Then
             WebBrowser1.Stop()
