@@ -136,7 +136,7 @@ Partial Module Okvir_Crop
                 ZoomedRatio = h_factor
             End If
         Catch ex As Exception
-            ZoomedRatio = 1UI
+            ZoomedRatio = 1
         End Try
 
         Prazen_Prostor_Sirina = CInt((Slika_Pokazi.PictureBox1.Width - (imageWidth * ZoomedRatio)) / 2)
@@ -203,10 +203,10 @@ Partial Module Okvir_Crop
 
             If Predogled = True Then
                 Dim Prejsnji As Image = Slika_Pokazi.PictureBox2.Image
-                Slika_Pokazi.PictureBox2.Image = CType(CroppedRemake, Image)
+                Slika_Pokazi.PictureBox2.Image = CroppedRemake
                 If Prejsnji IsNot Nothing Then Prejsnji.Dispose()
             Else
-                Slika_Pokazi.PictureBox1.Image = CType(CroppedRemake, Image)
+                Slika_Pokazi.PictureBox1.Image = CroppedRemake
             End If
 
         Catch ex As Exception

@@ -71,14 +71,14 @@ Public Class Slika_Pokazi
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        Dim x As String = ""
+        Dim Zacetna_Mapa As String = ""
         Try
             If My.Settings.Shrani_Sliko_Pot = "" Then
-                x = MAIN.Mapa_za_Shranjevanje_Slik
+                Zacetna_Mapa = MAIN.Mapa_za_Shranjevanje_Slik
             Else
-                x = My.Settings.Shrani_Sliko_Pot
+                Zacetna_Mapa = My.Settings.Shrani_Sliko_Pot
             End If
-            SaveFileDialog1.InitialDirectory = x
+            SaveFileDialog1.InitialDirectory = Zacetna_Mapa
             ' A cancelled dialog or an empty file name ends the save without writing anything (the
             ' dialog keeps the last name after a cancel).
             If Me.SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
@@ -96,8 +96,7 @@ Public Class Slika_Pokazi
                 Exit Sub
             End If
 
-            Dim image As Image = PictureBox1.Image()
-            image.Save(SaveFileDialog1.FileName, tmpImageFormat)
+            PictureBox1.Image.Save(SaveFileDialog1.FileName, tmpImageFormat)
             ' The chosen folder is remembered and becomes the starting folder next time. Until
             ' then, the wallpaper folder is used.
             My.Settings.Shrani_Sliko_Pot = System.IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
@@ -128,9 +127,9 @@ Public Class Slika_Pokazi
             ToolStripStatusLabel2.Text = PictureBox1.Image.Width & "x" & PictureBox1.Image.Height
             ToolStripStatusLabel4.Text = Prog.Dobi_Razmerje_iz_Resolucije(PictureBox1.Image.Width, PictureBox1.Image.Height)
             ToolStripStatusLabel5.Text = PictureBox1.Image.HorizontalResolution & " dpi"
-            Dim fazdnfi As New System.IO.FileInfo(MAIN.Slika_Zacasna_Datoteka)
+            Dim fInfo As New System.IO.FileInfo(MAIN.Slika_Zacasna_Datoteka)
             ' Size is shown in kB with no decimals. For example, 524288 bytes shows as "512 kB".
-            ToolStripStatusLabel3.Text = FormatNumber(fazdnfi.Length / 1024, 0) & " kB"
+            ToolStripStatusLabel3.Text = FormatNumber(fInfo.Length / 1024, 0) & " kB"
             ToolStripStatusLabel1.Text = ""
         Catch ex As Exception
         End Try
@@ -660,7 +659,7 @@ Public Class Slika_Pokazi
     Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
         ' The Byte channel values are converted to strings when the array is filled. The colour
         ' shown is the button's BackColor.
-        Dim kolx As String() = { _
+        Dim Deli As String() = { _
                                 "Average wallpaper color: Red=", _
                                 ToolStripButton4.BackColor.R, _
                                 ", Green=", _
@@ -668,11 +667,11 @@ Public Class Slika_Pokazi
                                 ", Blue=", _
                                 ToolStripButton4.BackColor.B _
                                 }
-        MsgBox(kolx(0) & kolx(1) & kolx(2) & kolx(3) & kolx(4) & kolx(5), MsgBoxStyle.Information)
+        MsgBox(Deli(0) & Deli(1) & Deli(2) & Deli(3) & Deli(4) & Deli(5), MsgBoxStyle.Information)
     End Sub
 
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
-        Dim kolx As String() = { _
+        Dim Deli As String() = { _
                                 "Dominant wallpaper color: Red=", _
                                 ToolStripButton5.BackColor.R, _
                                 ", Green=", _
@@ -680,6 +679,6 @@ Public Class Slika_Pokazi
                                 ", Blue=", _
                                 ToolStripButton5.BackColor.B _
                                 }
-        MsgBox(kolx(0) & kolx(1) & kolx(2) & kolx(3) & kolx(4) & kolx(5), MsgBoxStyle.Information)
+        MsgBox(Deli(0) & Deli(1) & Deli(2) & Deli(3) & Deli(4) & Deli(5), MsgBoxStyle.Information)
     End Sub
 End Class
